@@ -493,10 +493,11 @@ Public Class frmMain
         frmAbout.ShowDialog(Me)
     End Sub
     Private Sub BarButtonItem18_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles BarButtonItem18.ItemClick
-        System.Diagnostics.Process.Start("http://www.author-site.example/software/hash-explorer/")
+        ' Mono's shell execute does not reach the desktop's opener: links are handed to xdg-open.
+        System.Diagnostics.Process.Start("xdg-open", "http://www.author-site.example/software/hash-explorer/")
     End Sub
     Private Sub BarButtonItem19_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles BarButtonItem19.ItemClick
-        System.Diagnostics.Process.Start("http://www.author-site.example")
+        System.Diagnostics.Process.Start("xdg-open", "http://www.author-site.example")
     End Sub
 
     Private Sub BarButtonItem7_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles BarButtonItem7.ItemClick
@@ -665,7 +666,9 @@ Public Class frmMain
             If (Me.myTreeList.FocusedNode.GetDisplayText("Type") = "File") Then
                 Try
                     Dim objProcess As New System.Diagnostics.Process
-                    objProcess.StartInfo.FileName = Me.myTreeList.FocusedNode.GetDisplayText("FullName")
+                    ' Mono's shell execute does not reach the desktop's opener: the file is handed to xdg-open.
+                    objProcess.StartInfo.FileName = "xdg-open"
+                    objProcess.StartInfo.Arguments = """" & Me.myTreeList.FocusedNode.GetDisplayText("FullName") & """"
                     objProcess.StartInfo.Verb = "Open"
                     objProcess.StartInfo.WindowStyle = System.Diagnostics.ProcessWindowStyle.Normal
                     objProcess.Start()

@@ -1,0 +1,102 @@
+Imports System.Collections.Concurrent
+Imports System.Reflection
+Imports System.Threading
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>Runs every test's window work on one UI thread, and drives controls as a user does.</summary>
+Public Module Ui
+    Private ReadOnly work As New BlockingCollection(Of Action)
+    Private thread As Thread
+
+    Public Sub Run(action As Action)
+        If thread Is Nothing Then
+            thread = New Thread(Sub()
+                                    For Each a In work.GetConsumingEnumerable()
+                                        a()
+                                    Next
+                                End Sub) With {.IsBackground = True}
+            thread.SetApartmentState(ApartmentState.STA)
+            thread.Start()
+        End If
+        Dim failure As Exception = Nothing
+        Using done As New ManualResetEventSlim
+            work.Add(Sub()
+                         Try
+                             action()
+                         Catch ex As Exception
+                             failure = ex
+                         End Try
+                         done.Set()
+                     End Sub)
+            done.Wait()
+        End Using
+        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+    End Sub
+
+    ''' <summary>Lets the UI thread work until the condition holds; fails after the time-out.</summary>
+    Public Sub WaitFor(condition As Func(Of Boolean), Optional seconds As Integer = 20)
+        Dim limit = DateTime.Now.AddSeconds(seconds)
+        Do Until condition()
+            If DateTime.Now > limit Then Throw New TimeoutException("condition not met")
+            Application.DoEvents()
+            Thread.Sleep(10)
+        Loop
+    End Sub
+
+    Public Function Find(Of T As Control)(root As Control, Optional test As Func(Of T, Boolean) = Nothing) As T
+        For Each child As Control In root.Controls
+            Dim hit = TryCast(child, T)
+            If hit IsNot Nothing AndAlso (test Is Nothing OrElse test(hit)) Then Return hit
+            hit = Find(child, test)
+            If hit IsNot Nothing Then Return hit
+        Next
+        Return Nothing
+    End Function
+
+    Public Function StartMain() As frmMain
+        Dim form As New frmMain
+        form.Show()
+        WaitFor(Function() form.Visible)
+        Application.DoEvents()
+        Return form
+    End Function
+
+    ''' <summary>Clicks a ribbon button: its page is selected first, as a user does.</summary>
+    Public Sub ClickRibbon(form As Form, caption As String)
+        Dim button = Find(Of Button)(form, Function(b) b.Text = caption)
+        Dim page = CType(button.Parent.Parent.Parent, TabPage)
+        CType(page.Parent, TabControl).SelectedTab = page
+        Application.DoEvents()
+        button.PerformClick()
+    End Sub
+
+    Public Function MenuItem(form As Form, caption As String) As ToolStripMenuItem
+        Dim menu = Find(Of Button)(form, Function(b) b.ContextMenuStrip IsNot Nothing).ContextMenuStrip
+        Return menu.Items.OfType(Of ToolStripMenuItem).SelectMany(Function(i) {i}.Concat(i.DropDownItems.OfType(Of ToolStripMenuItem))).First(Function(i) i.Text = caption)
+    End Function
+
+    Public Function StatusText(form As Form) As String()
+        Return Find(Of StatusStrip)(form).Items.OfType(Of ToolStripItem).Select(Function(i) i.Text).ToArray()
+    End Function
+
+    ''' <summary>Calls a control's protected On... method, the way the control does on user input.</summary>
+    Public Sub Raise(control As Object, method As String, e As EventArgs)
+        control.GetType().GetMethod(method, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public, Nothing, {e.GetType()}, Nothing).Invoke(control, {e})
+    End Sub
+
+    ''' <summary>Answers the next modal window for which answer returns True, from a timer on the UI thread.</summary>
+    Public Sub Answer(answer As Func(Of Form, Boolean))
+        Dim timer As New System.Windows.Forms.Timer With {.Interval = 200}
+        AddHandler timer.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
+                                       If f.Visible AndAlso answer(f) Then
+                                           timer.Stop()
+                                           timer.Dispose()
+                                           Return
+                                       End If
+                                   Next
+                               End Sub
+        timer.Start()
+    End Sub
+End Module
