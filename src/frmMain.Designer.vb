@@ -55,6 +55,7 @@ Partial Class frmMain
         Me.colType = New DevExpress.XtraTreeList.Columns.TreeListColumn()
         Me.colSize = New DevExpress.XtraTreeList.Columns.TreeListColumn()
         Me.colAttributes = New DevExpress.XtraTreeList.Columns.TreeListColumn()
+        Me.colCheck = New DevExpress.XtraTreeList.Columns.TreeListColumn()
         Me.ImageCollection1 = New DevExpress.Utils.ImageCollection(Me.components)
         Me.PictureEdit1 = New DevExpress.XtraEditors.PictureEdit()
         Me.RibbonControl1 = New DevExpress.XtraBars.Ribbon.RibbonControl()
@@ -342,7 +343,7 @@ Partial Class frmMain
         '
         'myTreeList
         '
-        Me.myTreeList.Columns.AddRange(New DevExpress.XtraTreeList.Columns.TreeListColumn() {Me.colFullName, Me.colName, Me.colType, Me.colSize, Me.colAttributes})
+        Me.myTreeList.Columns.AddRange(New DevExpress.XtraTreeList.Columns.TreeListColumn() {Me.colFullName, Me.colName, Me.colType, Me.colSize, Me.colAttributes, Me.colCheck})
         Me.myTreeList.Dock = System.Windows.Forms.DockStyle.Fill
         Me.myTreeList.Location = New System.Drawing.Point(0, 0)
         Me.myTreeList.LookAndFeel.SkinName = "Office 2013"
@@ -402,6 +403,12 @@ Partial Class frmMain
         Me.colAttributes.Caption = "Attributes"
         Me.colAttributes.FieldName = "Attributes"
         Me.colAttributes.Name = "colAttributes"
+        '
+        'colCheck
+        '
+        Me.colCheck.Caption = "Check"
+        Me.colCheck.FieldName = "Check"
+        Me.colCheck.Name = "colCheck"
         '
         'ImageCollection1
         '
@@ -687,6 +694,7 @@ Partial Class frmMain
     Friend WithEvents colName As DevExpress.XtraTreeList.Columns.TreeListColumn
     Friend WithEvents colSize As DevExpress.XtraTreeList.Columns.TreeListColumn
     Friend WithEvents colAttributes As DevExpress.XtraTreeList.Columns.TreeListColumn
+    Friend WithEvents colCheck As DevExpress.XtraTreeList.Columns.TreeListColumn
     Friend WithEvents RibbonPage2 As DevExpress.XtraBars.Ribbon.RibbonPage
     Friend WithEvents RibbonGalleryBarItem1 As DevExpress.XtraBars.RibbonGalleryBarItem
     Friend WithEvents RibbonPageGroup8 As DevExpress.XtraBars.Ribbon.RibbonPageGroup

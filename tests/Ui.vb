@@ -100,3 +100,37 @@ Public Module Ui
         timer.Start()
     End Sub
 End Module
+
+''' <summary>A temporary folder holding sub/inner.txt, a.txt ("abc") and b.txt ("aab").</summary>
+Public Module Fixture
+    Public Function TempTree() As String
+        Dim root = IO.Path.Combine(IO.Path.GetTempPath(), "cytenor-" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(IO.Path.Combine(root, "sub"))
+        IO.File.WriteAllText(IO.Path.Combine(root, "sub", "inner.txt"), "inner")
+        IO.File.WriteAllText(IO.Path.Combine(root, "a.txt"), "abc")
+        IO.File.WriteAllText(IO.Path.Combine(root, "b.txt"), "aab")
+        Return root
+    End Function
+
+    Public Sub Press(tree As DevExpress.XtraTreeList.TreeList, node As DevExpress.XtraTreeList.Nodes.TreeListNode, key As Keys)
+        tree.FocusedNode = node
+        Raise(tree, "OnKeyDown", New KeyEventArgs(key))
+    End Sub
+
+    ''' <summary>Opens the tree from the root drive down to path with Enter, as a user does.</summary>
+    Public Function Open(tree As DevExpress.XtraTreeList.TreeList, path As String) As DevExpress.XtraTreeList.Nodes.TreeListNode
+        Dim node = tree.Nodes.First(Function(n) n.GetDisplayText("FullName") = "/")
+        For Each part In path.Split("/"c).Where(Function(p) p <> "")
+            Press(tree, node, Keys.Enter)
+            node = node.Nodes.First(Function(n) n.GetDisplayText("Name") = part)
+        Next
+        Return node
+    End Function
+
+    ''' <summary>Lists a folder in the grid by focusing its node in the tree.</summary>
+    Public Function List(form As frmMain, path As String) As DevExpress.XtraTreeList.TreeList
+        Dim tree = Find(Of DevExpress.XtraTreeList.TreeList)(form)
+        tree.FocusedNode = Open(tree, path)
+        Return tree
+    End Function
+End Module
