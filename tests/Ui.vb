@@ -134,3 +134,24 @@ Public Module Fixture
         Return tree
     End Function
 End Module
+
+Public Module Dialogs
+    ''' <summary>Answers the next file dialog with a path, or cancels it when path is Nothing.</summary>
+    Public Sub FileDialogAnswer(path As String)
+        Answer(Function(f)
+                   If f.GetType().FullName <> "System.Windows.Forms.CommonDialog+DialogForm" Then Return False
+                   If path IsNot Nothing Then Find(Of ComboBox)(f, Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = path
+                   Find(Of Button)(f, Function(b) b.Text = If(path Is Nothing, "Cancel", If(f.Text = "Open", "Open", "Save"))).PerformClick()
+                   Return True
+               End Function)
+    End Sub
+
+    ''' <summary>Lists the temporary tree's folder and hashes it with MD5.</summary>
+    Public Function Hashed(folder As String) As frmMain
+        Dim form = StartMain()
+        List(form, folder)
+        ClickRibbon(form, "Calculate MD5")
+        WaitFor(Function() form.GridControl1.Enabled)
+        Return form
+    End Function
+End Module

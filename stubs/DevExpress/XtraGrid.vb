@@ -245,17 +245,21 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Dim doc As New MigraDoc.DocumentObjectModel.Document
             Dim section = doc.AddSection()
             section.PageSetup = doc.DefaultPageSetup.Clone()
-            section.PageSetup.Orientation = MigraDoc.DocumentObjectModel.Orientation.Landscape
+            section.PageSetup.PageWidth = MigraDoc.DocumentObjectModel.Unit.FromCentimeter(29.7)
+            section.PageSetup.PageHeight = MigraDoc.DocumentObjectModel.Unit.FromCentimeter(21)
+            section.PageSetup.LeftMargin = MigraDoc.DocumentObjectModel.Unit.FromCentimeter(1.5)
+            section.PageSetup.RightMargin = MigraDoc.DocumentObjectModel.Unit.FromCentimeter(1.5)
             doc.Styles("Normal").Font.Size = 7
             Dim table = section.AddTable()
             table.Borders.Width = 0.5
             For Each share In Widths()
-                table.AddColumn(MigraDoc.DocumentObjectModel.Unit.FromCentimeter(24 * share))
+                table.AddColumn(MigraDoc.DocumentObjectModel.Unit.FromCentimeter(26.5 * share))
             Next
             For Each values In Me.Table()
                 Dim row = table.AddRow()
                 For c = 0 To values.Length - 1
-                    row.Cells(c).AddParagraph(values(c))
+                    ' A zero-width space every 32 characters lets a long hash wrap inside its cell.
+                    row.Cells(c).AddParagraph(Text.RegularExpressions.Regex.Replace(values(c), "(\S{32})(?=\S)", "$1" & ChrW(&H200B)))
                 Next
             Next
             Return doc
