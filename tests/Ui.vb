@@ -136,12 +136,13 @@ Public Module Fixture
 End Module
 
 Public Module Dialogs
-    ''' <summary>Answers the next file dialog with a path, or cancels it when path is Nothing.</summary>
-    Public Sub FileDialogAnswer(path As String)
+    ''' <summary>Answers the next file dialog with a path, or cancels it when path is Nothing; then answers the next window with after.</summary>
+    Public Sub FileDialogAnswer(path As String, Optional after As Func(Of Form, Boolean) = Nothing)
         Answer(Function(f)
                    If f.GetType().FullName <> "System.Windows.Forms.CommonDialog+DialogForm" Then Return False
                    If path IsNot Nothing Then Find(Of ComboBox)(f, Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = path
-                   Find(Of Button)(f, Function(b) b.Text = If(path Is Nothing, "Cancel", If(f.Text = "Open", "Open", "Save"))).PerformClick()
+                   Find(Of Button)(f, Function(b) If(path Is Nothing, b.Text = "Cancel", b.Text = "Save" OrElse b.Text = "Open")).PerformClick()
+                   If after IsNot Nothing Then Answer(after)
                    Return True
                End Function)
     End Sub
