@@ -22,7 +22,7 @@ Public Class StartTests
                    Dim skins = Find(Of ComboBox)(form)
                    skins.SelectedItem = "Office 2013"
                    Raise(skins, "OnSelectionChangeCommitted", EventArgs.Empty)
-                   Assert.Equal(Color.White, Find(Of DevExpress.XtraBars.Ribbon.RibbonControl)(form).BackColor)
+                   Assert.Equal(Color.White, Find(Of Button)(form, Function(b) b.Text = "File").BackColor)
                    Find(Of CheckBox)(form, Function(c) c.Text = "Show Drag and Drop").Checked = False
                    Assert.False(form.PictureEdit1.Visible)
                    form.Close()

@@ -1,6 +1,6 @@
 ' Stand-in for the commercial UI library's skins, image collections, art cache and splash screens.
 Namespace DevExpress.LookAndFeel
-    ''' <summary>A skin is a colour scheme: the form's back colour and the ribbon's and status bar's colours.</summary>
+    ''' <summary>A skin is a colour scheme: the form's back colour and the application button's and status bar's colours.</summary>
     Public Class UserLookAndFeel
         Friend Shared ReadOnly Skins As New Dictionary(Of String, Color()) From {
             {"Office 2016 Colorful", {SystemColors.Control, Color.FromArgb(43, 87, 154), Color.White}},
@@ -23,9 +23,10 @@ Namespace DevExpress.LookAndFeel
         End Property
         Private Shared Sub Paint(control As Control, colours As Color())
             If TypeOf control Is Form Then control.BackColor = colours(0)
-            If TypeOf control Is XtraBars.Ribbon.RibbonControl OrElse TypeOf control Is XtraBars.Ribbon.RibbonStatusBar Then
-                control.BackColor = colours(1)
-                control.ForeColor = colours(2)
+            Dim accent As Control = If(TryCast(control, XtraBars.Ribbon.RibbonControl)?.AppButton, TryCast(control, XtraBars.Ribbon.RibbonStatusBar))
+            If accent IsNot Nothing Then
+                accent.BackColor = colours(1)
+                accent.ForeColor = colours(2)
             End If
             For Each child As Control In control.Controls
                 Paint(child, colours)

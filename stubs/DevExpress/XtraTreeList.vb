@@ -129,10 +129,12 @@ Namespace DevExpress.XtraTreeList
             ShowNodeToolTips = True
             HideSelection = False
             StateImageList = New ImageList
-            For Each state In {ButtonState.Normal, ButtonState.Checked, ButtonState.Checked Or ButtonState.Inactive}
+            ' Unchecked, Checked, and Indeterminate as a filled square.
+            For Each state In {ButtonState.Normal, ButtonState.Checked, ButtonState.Normal Or ButtonState.Pushed}
                 Dim box As New Bitmap(16, 16)
                 Using g = Graphics.FromImage(box)
-                    ControlPaint.DrawCheckBox(g, 2, 2, 12, 12, state Or ButtonState.Flat)
+                    ControlPaint.DrawCheckBox(g, 2, 2, 12, 12, (state And Not ButtonState.Pushed) Or ButtonState.Flat)
+                    If state.HasFlag(ButtonState.Pushed) Then g.FillRectangle(Brushes.DimGray, 5, 5, 6, 6)
                 End Using
                 StateImageList.Images.Add(box)
             Next
