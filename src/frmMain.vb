@@ -552,6 +552,8 @@ Public Class frmMain
             ' Check if droppen object is a File or a Dir
             If (File.GetAttributes(strDroppedFile) And FileAttributes.Directory) = FileAttributes.Directory Then
 
+                ' A folder is listed, not shown in the single-file dialog, so the dialog must not take it later.
+                bIsDropped = False
                 Me.BarStaticItem1.Caption = strDroppedFile
                 Try
                     Dim inlist As New System.Collections.ArrayList

@@ -20,7 +20,7 @@ Public Class frmSingle
             New Record_Single("RIPEMD-160", RIPEMD160CalcFile(strFile)),
             New Record_Single("SHANNON'S ENTROPY", SHANNON_ENTROPYCalcFile(strFile))}
         GridControl1.DataSource = inlist
-        GridView1.Columns("Algorithm").Width = 120
-        GridView1.Columns("HashValue").Width = 620
+        GridView1.Columns("Algorithm").Width = 140
+        GridView1.Columns("HashValue").Width = 600
     End Sub
 End Class

@@ -27,6 +27,9 @@ Public Class DialogTests
                    Raise(form.PictureEdit1, "OnDragDrop", New DragEventArgs(data, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
                    Assert.Equal(folder & "/b.txt", noted(0))
                    noted.Clear()
+                   ' A dropped folder is listed and leaves the next double-click to the tree.
+                   data = New DataObject(DataFormats.FileDrop, New String() {folder})
+                   Raise(form.PictureEdit1, "OnDragDrop", New DragEventArgs(data, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
                    NoteSingle(noted)
                    tree.FocusedNode = node.Nodes(1)
                    Raise(tree, "OnDoubleClick", EventArgs.Empty)

@@ -36,6 +36,7 @@ Public Class StartTests
                    Assert.False(Find(Of CheckBox)(form, Function(c) c.Text = "Show Drag and Drop").Checked)
                    Global.CyteNor.My.MySettings.Default.Theme = ""
                    Global.CyteNor.My.MySettings.Default.DragDrop = True
+                   Global.CyteNor.My.MySettings.Default.Save()
                    form.Close()
                End Sub)
     End Sub

@@ -47,15 +47,11 @@ Namespace DevExpress.XtraEditors.Controls
 
     Public Enum ButtonPredefines
         Glyph
-        Combo
-        Ellipsis
     End Enum
 
     Public Class EditorButton
         Public Sub New(kind As ButtonPredefines)
-            Me.Kind = kind
         End Sub
-        Public ReadOnly Property Kind As ButtonPredefines
     End Class
 End Namespace
 

@@ -34,7 +34,6 @@ Namespace DevExpress.XtraTreeList
         Public Sub New(node As TreeListNode)
             MyBase.New(node)
         End Sub
-        Public Property CanExpand As Boolean = True
     End Class
 
     Public Class FocusedNodeChangedEventArgs
@@ -249,9 +248,7 @@ Namespace DevExpress.XtraTreeList
         Protected Overrides Sub OnBeforeExpand(e As TreeViewCancelEventArgs)
             Dim node = TryCast(e.Node, TreeListNode)
             If node IsNot Nothing Then
-                Dim args As New BeforeExpandEventArgs(node)
-                RaiseEvent BeforeExpand(Me, args)
-                e.Cancel = Not args.CanExpand
+                RaiseEvent BeforeExpand(Me, New BeforeExpandEventArgs(node))
             End If
             MyBase.OnBeforeExpand(e)
         End Sub
