@@ -16,11 +16,9 @@ Public Class DialogTests
     <Fact>
     Public Sub J13_DoubleClickOrDropShowsEveryValueOfTheFile()
         Dim folder = TempTree()
-        Ui.Run(Sub()
-                   Dim form = StartMain()
-                   Dim tree = Find(Of TreeList)(form)
-                   Dim node = Open(tree, folder)
-                   Press(tree, node, Keys.Enter)
+        WithMain(Sub(form)
+                   Dim node = Open(form, folder)
+                   Press(node, Keys.Enter)
                    Dim noted As New List(Of String)
                    NoteSingle(noted)
                    Dim data As New DataObject(DataFormats.FileDrop, New String() {IO.Path.Combine(folder, "b.txt")})
@@ -31,6 +29,7 @@ Public Class DialogTests
                    data = New DataObject(DataFormats.FileDrop, New String() {folder})
                    Raise(form.PictureEdit1, "OnDragDrop", New DragEventArgs(data, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
                    NoteSingle(noted)
+                   Dim tree = Find(Of TreeList)(form)
                    tree.FocusedNode = node.Nodes(1)
                    Raise(tree, "OnDoubleClick", EventArgs.Empty)
                    Assert.Equal({folder & "/a.txt",
@@ -41,7 +40,6 @@ Public Class DialogTests
                                  "SHA-512=ddaf35a193617abacc417349ae20413112e6fa4e89a97ea20a9eeee64b55d39a2192992a274fc1a836ba3c23a3feebbd454d4423643ce80e2a9ac94fa54ca49f",
                                  "RIPEMD-160=8eb208f7e05d987a9b044a8e98c6b087f15a0bfc",
                                  "SHANNON'S ENTROPY=" & modMain.ShannonEntropy("abc")}, noted)
-                   form.Close()
                End Sub)
     End Sub
 
@@ -84,7 +82,6 @@ Public Class DialogTests
                    FileDialogAnswer(Nothing)
                    ClickRibbon(form, "Verify Against Saved Results")
                    Assert.DoesNotContain(Application.OpenForms.Cast(Of Form), Function(f) TypeOf f Is frmCompareSaved AndAlso f.Visible)
-                   form.Close()
                End Sub)
     End Sub
 End Class

@@ -15,28 +15,24 @@ Public Class HashTests
     <Fact>
     Public Sub J5_CalculateMD5FillsEachRowAndAnUnreadableFileGetsAnEmptyHash()
         Dim folder = TempTree()
-        Ui.Run(Sub()
-                   Dim form = StartMain()
+        WithMain(Sub(form)
                    List(form, folder)
                    IO.File.Delete(IO.Path.Combine(folder, "b.txt"))
                    RunAndWait(form, "Calculate MD5")
                    Assert.Equal("900150983cd24fb0d6963f7d28e17f72", Cell(form, "a.txt", "HashValue"))
                    Assert.Equal("MD5", Cell(form, "a.txt", "Algorithm"))
                    Assert.Equal("", Cell(form, "b.txt", "HashValue"))
-                   form.Close()
                End Sub)
     End Sub
 
     <Fact>
     Public Sub J6_ShannonFillsEachRowWithItsEntropy()
         Dim folder = TempTree()
-        Ui.Run(Sub()
-                   Dim form = StartMain()
+        WithMain(Sub(form)
                    List(form, folder)
                    RunAndWait(form, "Shannon")
                    Assert.Equal(Math.Log(3, 2), CDbl(Cell(form, "a.txt", "HashValue")), 9)
                    Assert.Equal("SHANNON'S ENTROPY", Cell(form, "a.txt", "Algorithm"))
-                   form.Close()
                End Sub)
     End Sub
 

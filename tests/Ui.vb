@@ -112,27 +112,36 @@ Public Module Fixture
         Return root
     End Function
 
-    Public Sub Press(tree As DevExpress.XtraTreeList.TreeList, node As DevExpress.XtraTreeList.Nodes.TreeListNode, key As Keys)
+    Public Sub Press(node As DevExpress.XtraTreeList.Nodes.TreeListNode, key As Keys)
+        Dim tree = CType(DirectCast(node, TreeNode).TreeView, DevExpress.XtraTreeList.TreeList)
         tree.FocusedNode = node
         Raise(tree, "OnKeyDown", New KeyEventArgs(key))
     End Sub
 
-    ''' <summary>Opens the tree from the root drive down to path with Enter, as a user does.</summary>
-    Public Function Open(tree As DevExpress.XtraTreeList.TreeList, path As String) As DevExpress.XtraTreeList.Nodes.TreeListNode
-        Dim node = tree.Nodes.First(Function(n) n.GetDisplayText("FullName") = "/")
+    ''' <summary>Opens the main window's tree from the root drive down to path with Enter, as a user does.</summary>
+    Public Function Open(form As frmMain, path As String) As DevExpress.XtraTreeList.Nodes.TreeListNode
+        Dim node = Find(Of DevExpress.XtraTreeList.TreeList)(form).Nodes.First(Function(n) n.GetDisplayText("FullName") = "/")
         For Each part In path.Split("/"c).Where(Function(p) p <> "")
-            Press(tree, node, Keys.Enter)
+            Press(node, Keys.Enter)
             node = node.Nodes.First(Function(n) n.GetDisplayText("Name") = part)
         Next
         Return node
     End Function
 
     ''' <summary>Lists a folder in the grid by focusing its node in the tree.</summary>
-    Public Function List(form As frmMain, path As String) As DevExpress.XtraTreeList.TreeList
-        Dim tree = Find(Of DevExpress.XtraTreeList.TreeList)(form)
-        tree.FocusedNode = Open(tree, path)
-        Return tree
-    End Function
+    Public Sub List(form As frmMain, path As String)
+        Dim node = Open(form, path)
+        DirectCast(node, TreeNode).TreeView.SelectedNode = node
+    End Sub
+
+    ''' <summary>Starts the main window on the UI thread, runs the steps on it, then closes it.</summary>
+    Public Sub WithMain(steps As Action(Of frmMain))
+        Run(Sub()
+                Dim form = StartMain()
+                steps(form)
+                form.Close()
+            End Sub)
+    End Sub
 End Module
 
 Public Module Dialogs
