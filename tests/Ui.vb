@@ -20,17 +20,17 @@ Public Module Ui
             thread.Start()
         End If
         Dim failure As Exception = Nothing
-        Using done As New ManualResetEventSlim
-            work.Add(Sub()
-                         Try
-                             action()
-                         Catch ex As Exception
-                             failure = ex
-                         End Try
-                         done.Set()
-                     End Sub)
-            done.Wait()
-        End Using
+        Dim done As New ManualResetEventSlim
+        work.Add(Sub()
+                     Try
+                         action()
+                     Catch ex As Exception
+                         failure = ex
+                     End Try
+                     done.Set()
+                 End Sub)
+        ' A window left open by a fault fails the test instead of hanging the run.
+        If Not done.Wait(TimeSpan.FromSeconds(60)) Then Throw New TimeoutException("the UI thread did not finish")
         If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
     End Sub
 
@@ -159,6 +159,9 @@ Public Module Dialogs
     ''' <summary>Lists the temporary tree's folder and hashes it with MD5.</summary>
     Public Function Hashed(folder As String) As frmMain
         Dim form = StartMain()
+        ' The file dialogs open in the test's folder, whatever folder the last run left behind.
+        form.SaveFileDialog1.InitialDirectory = folder
+        Global.CyteNor.My.MyProject.Forms.frmCompareSaved.OpenFileDialog1.InitialDirectory = folder
         List(form, folder)
         ClickRibbon(form, "Calculate MD5")
         WaitFor(Function() form.GridControl1.Enabled)
