@@ -30,24 +30,4 @@ Public Class frmCompareSaved
         GridView1.Columns("Name").Width = 200
         GridView1.Columns("HashValue").Width = 300
     End Sub
-
-    Private Function CalcFile(ByVal strAlgorithm As String, ByVal filepath As String) As String
-        Select Case strAlgorithm
-            Case "MD5"
-                Return MD5CalcFile(filepath)
-            Case "SHA-1"
-                Return SHACalcFile(filepath)
-            Case "SHA-256"
-                Return SHA256CalcFile(filepath)
-            Case "SHA-384"
-                Return SHA384CalcFile(filepath)
-            Case "SHA-512"
-                Return SHA512CalcFile(filepath)
-            Case "RIPEMD-160"
-                Return RIPEMD160CalcFile(filepath)
-            Case "SHANNON'S ENTROPY"
-                Return SHANNON_ENTROPYCalcFile(filepath)
-        End Select
-        Return ""
-    End Function
 End Class

@@ -815,26 +815,7 @@ Public Class frmMain
                 ' The algorithm is read from the shared field when the worker runs, not when it is
                 ' queued. Changing strSelectedAlgorithm during a run would change what later rows
                 ' compute and the Algorithm label HASHResult writes.
-                Select Case strSelectedAlgorithm
-                    Case "MD5"
-                        HASHDelegate.Invoke(index, MD5CalcFile(file))
-                    Case "SHA-1"
-                        HASHDelegate.Invoke(index, SHACalcFile(file))
-                    Case "SHA-256"
-                        HASHDelegate.Invoke(index, SHA256CalcFile(file))
-                    Case "SHA-384"
-                        HASHDelegate.Invoke(index, SHA384CalcFile(file))
-                    Case "SHA-512"
-                        HASHDelegate.Invoke(index, SHA512CalcFile(file))
-                    Case "RIPEMD-160"
-                        HASHDelegate.Invoke(index, RIPEMD160CalcFile(file))
-                    Case "SHANNON'S ENTROPY"
-                        HASHDelegate.Invoke(index, SHANNON_ENTROPYCalcFile(file))
-                    ' An unrecognised algorithm name also reports an empty result. HASHResult
-                    ' treats that the same as a failure and clears the hash cell.
-                    Case Else
-                        HASHDelegate.Invoke(index, "")
-                End Select
+                HASHDelegate.Invoke(index, CalcFile(strSelectedAlgorithm, file))
 
             Catch ex As Exception
 

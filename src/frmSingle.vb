@@ -11,14 +11,10 @@ Public Class frmSingle
             bIsDropped = False
         End If
         lblFile.Text = strFile
-        Dim inlist As New List(Of Record_Single) From {
-            New Record_Single("MD5", MD5CalcFile(strFile)),
-            New Record_Single("SHA-1", SHACalcFile(strFile)),
-            New Record_Single("SHA-256", SHA256CalcFile(strFile)),
-            New Record_Single("SHA-384", SHA384CalcFile(strFile)),
-            New Record_Single("SHA-512", SHA512CalcFile(strFile)),
-            New Record_Single("RIPEMD-160", RIPEMD160CalcFile(strFile)),
-            New Record_Single("SHANNON'S ENTROPY", SHANNON_ENTROPYCalcFile(strFile))}
+        Dim inlist As New List(Of Record_Single)
+        For Each strAlgorithm As String In {"MD5", "SHA-1", "SHA-256", "SHA-384", "SHA-512", "RIPEMD-160", "SHANNON'S ENTROPY"}
+            inlist.Add(New Record_Single(strAlgorithm, CalcFile(strAlgorithm, strFile)))
+        Next
         GridControl1.DataSource = inlist
         GridView1.Columns("Algorithm").Width = 140
         GridView1.Columns("HashValue").Width = 600

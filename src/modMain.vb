@@ -262,6 +262,33 @@ Module modMain
     End Class
 
     ''' <summary>
+    ''' The value of a file by the algorithm's name as the ribbon, the .HER file and the dialogs
+    ''' give it, through the *CalcFile function for that algorithm.
+    ''' </summary>
+    Public Function CalcFile(ByVal strAlgorithm As String, ByVal filepath As String) As String
+        Select Case strAlgorithm
+            Case "MD5"
+                Return MD5CalcFile(filepath)
+            Case "SHA-1"
+                Return SHACalcFile(filepath)
+            Case "SHA-256"
+                Return SHA256CalcFile(filepath)
+            Case "SHA-384"
+                Return SHA384CalcFile(filepath)
+            Case "SHA-512"
+                Return SHA512CalcFile(filepath)
+            Case "RIPEMD-160"
+                Return RIPEMD160CalcFile(filepath)
+            Case "SHANNON'S ENTROPY"
+                Return SHANNON_ENTROPYCalcFile(filepath)
+            ' An unrecognised algorithm name also reports an empty result. HASHResult
+            ' treats that the same as a failure and clears the hash cell.
+            Case Else
+                Return ""
+        End Select
+    End Function
+
+    ''' <summary>
     ''' Returns an empty string if the entropy calculation throws, since the exception is swallowed.
     ''' Callers must treat "" as failure.
     ''' </summary>
