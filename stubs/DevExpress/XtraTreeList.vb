@@ -193,8 +193,9 @@ Namespace DevExpress.XtraTreeList
         End Sub
 
         Private Sub Flush()
+            Dim field = VisibleColumns().Select(Function(c) c.FieldName).FirstOrDefault()
             For Each entry In pending
-                entry.Value.Sort(AddressOf Compare)
+                entry.Value.Sort(Function(node1, node2) Compare(node1, node2, field))
                 ' A node whose children were not loaded yet holds only a placeholder.
                 If entry.Key.Count = 1 AndAlso Not TypeOf entry.Key(0) Is TreeListNode Then entry.Key.Clear()
                 entry.Key.AddRange(entry.Value.ToArray())
@@ -205,11 +206,15 @@ Namespace DevExpress.XtraTreeList
             pending.Clear()
         End Sub
 
-        Private Function Compare(node1 As TreeListNode, node2 As TreeListNode) As Integer
+        Private Function VisibleColumns() As IEnumerable(Of TreeListColumn)
+            Return Columns.Where(Function(c) c.Visible).OrderBy(Function(c) c.VisibleIndex)
+        End Function
+
+        ''' <summary>CompareNodeValues decides; else the first visible column's text does.</summary>
+        Private Function Compare(node1 As TreeListNode, node2 As TreeListNode, field As String) As Integer
             Dim e As New CompareNodeValuesEventArgs(node1, node2, SortOrder.Ascending)
             RaiseEvent CompareNodeValues(Me, e)
             If e.HasResult Then Return e.Result
-            Dim field = Columns.Where(Function(c) c.Visible).OrderBy(Function(c) c.VisibleIndex).Select(Function(c) c.FieldName).FirstOrDefault()
             Return String.Compare(node1.GetDisplayText(field), node2.GetDisplayText(field), StringComparison.CurrentCultureIgnoreCase)
         End Function
 
@@ -231,7 +236,7 @@ Namespace DevExpress.XtraTreeList
 
         ''' <summary>Text, images and tool tip of a node, from its values and the events.</summary>
         Friend Sub ShowNode(node As TreeListNode)
-            node.Text = String.Join("    ", Columns.Where(Function(c) c.Visible).OrderBy(Function(c) c.VisibleIndex).
+            node.Text = String.Join("    ", VisibleColumns().
                 Select(Function(c) node.GetDisplayText(c.FieldName)).Where(Function(s) s <> ""))
             Dim image As New GetSelectImageEventArgs(node)
             RaiseEvent GetSelectImage(Me, image)
