@@ -7,7 +7,7 @@ Public Class DialogTests
                    Dim dialog = TryCast(f, frmSingle)
                    If dialog Is Nothing Then Return False
                    noted.Add(dialog.lblFile.Text)
-                   noted.AddRange(Enumerable.Range(0, dialog.GridView1.DataRowCount).Select(Function(i) CStr(dialog.GridView1.GetRowCellValue(i, "Algorithm")) & "=" & CStr(dialog.GridView1.GetRowCellValue(i, "HashValue"))))
+                   noted.AddRange(Column(dialog.GridView1, "Algorithm").Zip(Column(dialog.GridView1, "HashValue"), Function(a, v) a & "=" & v))
                    dialog.Close()
                    Return True
                End Function)

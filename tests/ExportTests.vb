@@ -1,8 +1,4 @@
 Public Class ExportTests
-    Private Shared Function Grid(form As frmMain, field As String) As String()
-        Return Enumerable.Range(0, form.GridView1.DataRowCount).Select(Function(i) CStr(form.GridView1.GetRowCellValue(i, field))).ToArray()
-    End Function
-
     <Fact>
     Public Sub J7_SaveResultsWritesOneLineOfEightFieldsPerRow()
         Dim folder = TempTree()
@@ -14,9 +10,9 @@ Public Class ExportTests
                    ClickRibbon(form, "Save Results")
                    Dim lines = IO.File.ReadAllLines(her).Select(Function(l) l.Split(","c)).ToArray()
                    Assert.All(lines, Sub(l) Assert.Equal(8, l.Length))
-                   Assert.Equal(Grid(form, "Name"), lines.Select(Function(l) l(0)))
-                   Assert.Equal(Grid(form, "Modified"), lines.Select(Function(l) l(4)))
-                   Assert.Equal(Grid(form, "HashValue"), lines.Select(Function(l) l(7)))
+                   Assert.Equal(Column(form.GridView1, "Name"), lines.Select(Function(l) l(0)))
+                   Assert.Equal(Column(form.GridView1, "Modified"), lines.Select(Function(l) l(4)))
+                   Assert.Equal(Column(form.GridView1, "HashValue"), lines.Select(Function(l) l(7)))
                    Assert.All(lines, Sub(l) Assert.Equal("MD5", l(6)))
                    form.Close()
                End Sub)
@@ -68,7 +64,7 @@ Public Class ExportTests
                    Dim form = Hashed(folder)
                    FileDialogAnswer(txt)
                    ClickRibbon(form, "Save All Values Only")
-                   Assert.Equal(Grid(form, "HashValue"), IO.File.ReadAllLines(txt))
+                   Assert.Equal(Column(form.GridView1, "HashValue"), IO.File.ReadAllLines(txt))
                    form.Close()
                End Sub)
     End Sub
@@ -79,7 +75,7 @@ Public Class ExportTests
         Ui.Run(Sub()
                    Dim form = Hashed(folder)
                    ClickRibbon(form, "Copy All Values")
-                   Assert.Equal(String.Join(vbCrLf, Grid(form, "HashValue")) & vbCrLf, Clipboard.GetText())
+                   Assert.Equal(String.Join(vbCrLf, Column(form.GridView1, "HashValue")) & vbCrLf, Clipboard.GetText())
                    form.Close()
                End Sub)
     End Sub

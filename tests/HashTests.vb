@@ -1,7 +1,7 @@
 Public Class HashTests
     Private Shared Function Cell(form As frmMain, file As String, field As String) As String
-        Dim row = Enumerable.Range(0, form.GridView1.DataRowCount).First(Function(i) CStr(form.GridView1.GetRowCellValue(i, "Name")).EndsWith(file))
-        Return CStr(form.GridView1.GetRowCellValue(row, field))
+        Dim row = Array.FindIndex(Column(form.GridView1, "Name"), Function(n) n.EndsWith(file))
+        Return Column(form.GridView1, field)(row)
     End Function
 
     Private Shared Sub RunAndWait(form As frmMain, caption As String)

@@ -6,10 +6,6 @@ Public Class TreeTests
         Return node.Nodes.Select(Function(n) n.GetDisplayText("Name")).ToArray()
     End Function
 
-    Private Shared Function Rows(form As frmMain) As String()
-        Return Enumerable.Range(0, form.GridView1.DataRowCount).Select(Function(i) CStr(form.GridView1.GetRowCellValue(i, "Name"))).ToArray()
-    End Function
-
     <Fact>
     Public Sub J2_ExpandingAFolderShowsFoldersThenFilesOnce()
         Dim folder = TempTree()
@@ -34,7 +30,7 @@ Public Class TreeTests
         WithMain(Sub(form)
                    List(form, folder)
                    Assert.Equal(2, form.GridView1.DataRowCount)
-                   Assert.Equal({folder & "/a.txt", folder & "/b.txt"}, Rows(form).OrderBy(Function(n) n))
+                   Assert.Equal({folder & "/a.txt", folder & "/b.txt"}, Column(form.GridView1, "Name").OrderBy(Function(n) n))
                    Assert.Equal("0 KB", form.GridView1.GetRowCellValue(0, "Size"))
                    Assert.Equal("", form.GridView1.GetRowCellValue(0, "HashValue"))
                    Dim shown = form.GridView1.Columns.Where(Function(c) c.Visible).Select(Function(c) c.FieldName)
@@ -105,7 +101,7 @@ Public Class TreeTests
                    Assert.Equal(DragDropEffects.Copy, e.Effect)
                    Raise(form.PictureEdit1, "OnDragDrop", e)
                    Assert.Equal(2, form.GridView1.DataRowCount)
-                   Assert.Equal({folder & "/a.txt", folder & "/b.txt"}, Rows(form).OrderBy(Function(n) n))
+                   Assert.Equal({folder & "/a.txt", folder & "/b.txt"}, Column(form.GridView1, "Name").OrderBy(Function(n) n))
                    Assert.Equal(folder, StatusText(form)(0))
                End Sub)
     End Sub

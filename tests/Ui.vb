@@ -76,6 +76,11 @@ Public Module Ui
         Return menu.Items.OfType(Of ToolStripMenuItem).SelectMany(Function(i) {i}.Concat(i.DropDownItems.OfType(Of ToolStripMenuItem))).First(Function(i) i.Text = caption)
     End Function
 
+    ''' <summary>A column of a grid's rows as text, in row order.</summary>
+    Public Function Column(view As DevExpress.XtraGrid.Views.Grid.GridView, field As String) As String()
+        Return Enumerable.Range(0, view.DataRowCount).Select(Function(i) CStr(view.GetRowCellValue(i, field))).ToArray()
+    End Function
+
     Public Function StatusText(form As Form) As String()
         Return Find(Of StatusStrip)(form).Items.OfType(Of ToolStripItem).Select(Function(i) i.Text).ToArray()
     End Function
