@@ -197,6 +197,10 @@ Public Class frmMain
                     End If
 
                 Catch ex As Exception
+                    ' The folder could not be listed: the previous folder's files must not stay listed under its name.
+                    GridControl1.DataSource = Nothing
+                    Me.GridControl1.RefreshDataSource()
+                    MsgBox(ex.Message)
                 End Try
             End If
         Else
@@ -601,6 +605,9 @@ Public Class frmMain
 
 
                 Catch ex As Exception
+                    GridControl1.DataSource = Nothing
+                    Me.GridControl1.RefreshDataSource()
+                    MsgBox(ex.Message)
                 End Try
             Else
                 frmSingle.ShowDialog(Me)
