@@ -16,7 +16,7 @@ Public Class frmMain
     Delegate Sub HASHClassDelegate(ByVal index As Integer, ByVal result As String)
     Private Shared threadcount As Integer = 0
 
-    Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmMain_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Try
             ' Initialize Tree
             Call InitRoot()
@@ -756,7 +756,7 @@ Public Class frmMain
     End Sub
 
     Private Sub frmMain_Closing(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
-        ' Saves the skin and drag-and-drop toggle that Form1_Load reads back on the next start.
+        ' Saves the skin and drag-and-drop toggle that frmMain_Load reads back on the next start.
         My.Settings.Theme = UserLookAndFeel.Default.SkinName
         My.Settings.DragDrop = BarToggleSwitchItem4.Checked
     End Sub
