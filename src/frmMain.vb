@@ -152,19 +152,19 @@ Public Class frmMain
                             Dim strAttributes As String = ""
                             ' Each flag adds a leading space and a code. An archived read-only
                             ' file gives " A R".
-                            If (System.IO.File.GetAttributes(objFI.FullName) And System.IO.FileAttributes.Archive) Then strAttributes += " " + "A"
-                            If (System.IO.File.GetAttributes(objFI.FullName) And System.IO.FileAttributes.Compressed) Then strAttributes += " " + "C"
-                            If (System.IO.File.GetAttributes(objFI.FullName) And System.IO.FileAttributes.Encrypted) Then strAttributes += " " + "E"
-                            If (System.IO.File.GetAttributes(objFI.FullName) And System.IO.FileAttributes.Hidden) Then strAttributes += " " + "H"
-                            If (System.IO.File.GetAttributes(objFI.FullName) And System.IO.FileAttributes.Offline) Then strAttributes += " " + "O"
-                            If (System.IO.File.GetAttributes(objFI.FullName) And System.IO.FileAttributes.ReadOnly) Then strAttributes += " " + "R"
-                            If (System.IO.File.GetAttributes(objFI.FullName) And System.IO.FileAttributes.ReparsePoint) Then strAttributes += " " + "RP"
-                            If (System.IO.File.GetAttributes(objFI.FullName) And System.IO.FileAttributes.System) Then strAttributes += " " + "S"
-                            If (System.IO.File.GetAttributes(objFI.FullName) And System.IO.FileAttributes.SparseFile) Then strAttributes += " " + "SF"
+                            If (System.IO.File.GetAttributes(objFI.FullName) And System.IO.FileAttributes.Archive) Then strAttributes += " A"
+                            If (System.IO.File.GetAttributes(objFI.FullName) And System.IO.FileAttributes.Compressed) Then strAttributes += " C"
+                            If (System.IO.File.GetAttributes(objFI.FullName) And System.IO.FileAttributes.Encrypted) Then strAttributes += " E"
+                            If (System.IO.File.GetAttributes(objFI.FullName) And System.IO.FileAttributes.Hidden) Then strAttributes += " H"
+                            If (System.IO.File.GetAttributes(objFI.FullName) And System.IO.FileAttributes.Offline) Then strAttributes += " O"
+                            If (System.IO.File.GetAttributes(objFI.FullName) And System.IO.FileAttributes.ReadOnly) Then strAttributes += " R"
+                            If (System.IO.File.GetAttributes(objFI.FullName) And System.IO.FileAttributes.ReparsePoint) Then strAttributes += " RP"
+                            If (System.IO.File.GetAttributes(objFI.FullName) And System.IO.FileAttributes.System) Then strAttributes += " S"
+                            If (System.IO.File.GetAttributes(objFI.FullName) And System.IO.FileAttributes.SparseFile) Then strAttributes += " SF"
                             ' Same rounding as in the tree: halves go to the even kilobyte, so 2.5
                             ' KB is listed as "2 KB".
                             strsize = Math.Round((objFI.Length / 1024)).ToString
-                            inlist.Add(New Record(objFI.FullName, strsize & " " + "KB", objFI.CreationTime, objFI.LastAccessTime, objFI.LastWriteTime, strAttributes, "", ""))
+                            inlist.Add(New Record(objFI.FullName, strsize & " KB", objFI.CreationTime, objFI.LastAccessTime, objFI.LastWriteTime, strAttributes, "", ""))
                             Me.GridControl1.DataSource = inlist
                             Me.GridControl1.RefreshDataSource()
                         Next
@@ -568,17 +568,17 @@ Public Class frmMain
                         Dim objFI As FileInfo
                         For Each objFI In objFileInfo
                             Dim strAttributes As String = ""
-                            If (File.GetAttributes(objFI.FullName) And FileAttributes.Archive) Then strAttributes += " " + "A"
-                            If (File.GetAttributes(objFI.FullName) And FileAttributes.Compressed) Then strAttributes += " " + "C"
-                            If (File.GetAttributes(objFI.FullName) And FileAttributes.Encrypted) Then strAttributes += " " + "E"
-                            If (File.GetAttributes(objFI.FullName) And FileAttributes.Hidden) Then strAttributes += " " + "H"
-                            If (File.GetAttributes(objFI.FullName) And FileAttributes.Offline) Then strAttributes += " " + "O"
-                            If (File.GetAttributes(objFI.FullName) And FileAttributes.ReadOnly) Then strAttributes += " " + "R"
-                            If (File.GetAttributes(objFI.FullName) And FileAttributes.ReparsePoint) Then strAttributes += " " + "RP"
-                            If (File.GetAttributes(objFI.FullName) And FileAttributes.System) Then strAttributes += " " + "S"
-                            If (File.GetAttributes(objFI.FullName) And FileAttributes.SparseFile) Then strAttributes += " " + "SF"
+                            If (File.GetAttributes(objFI.FullName) And FileAttributes.Archive) Then strAttributes += " A"
+                            If (File.GetAttributes(objFI.FullName) And FileAttributes.Compressed) Then strAttributes += " C"
+                            If (File.GetAttributes(objFI.FullName) And FileAttributes.Encrypted) Then strAttributes += " E"
+                            If (File.GetAttributes(objFI.FullName) And FileAttributes.Hidden) Then strAttributes += " H"
+                            If (File.GetAttributes(objFI.FullName) And FileAttributes.Offline) Then strAttributes += " O"
+                            If (File.GetAttributes(objFI.FullName) And FileAttributes.ReadOnly) Then strAttributes += " R"
+                            If (File.GetAttributes(objFI.FullName) And FileAttributes.ReparsePoint) Then strAttributes += " RP"
+                            If (File.GetAttributes(objFI.FullName) And FileAttributes.System) Then strAttributes += " S"
+                            If (File.GetAttributes(objFI.FullName) And FileAttributes.SparseFile) Then strAttributes += " SF"
                             strsize = Math.Round((objFI.Length / 1024)).ToString
-                            inlist.Add(New Record(objFI.FullName, strsize & " " + "KB", objFI.CreationTime, objFI.LastAccessTime, objFI.LastWriteTime, strAttributes, "", ""))
+                            inlist.Add(New Record(objFI.FullName, strsize & " KB", objFI.CreationTime, objFI.LastAccessTime, objFI.LastWriteTime, strAttributes, "", ""))
                             GridControl1.DataSource = inlist
                             GridControl1.RefreshDataSource()
                         Next
