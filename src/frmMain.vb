@@ -452,9 +452,7 @@ Public Class frmMain
         SaveFileDialog1.ShowDialog()
 
         If SaveFileDialog1.FileName <> "" Then
-            Dim strDirectory As String
-            strDirectory = SaveFileDialog1.FileName
-            GridView1.ExportToXls(strDirectory)
+            GridView1.ExportToXls(SaveFileDialog1.FileName)
         End If
     End Sub
     Private Sub BarButtonItem3_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles BarButtonItem3.ItemClick
@@ -463,9 +461,7 @@ Public Class frmMain
         SaveFileDialog1.ShowDialog()
 
         If SaveFileDialog1.FileName <> "" Then
-            Dim strDirectory As String
-            strDirectory = SaveFileDialog1.FileName
-            GridView1.ExportToCsv(strDirectory)
+            GridView1.ExportToCsv(SaveFileDialog1.FileName)
         End If
     End Sub
     Private Sub BarButtonItem5_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles BarButtonItem5.ItemClick
@@ -474,9 +470,7 @@ Public Class frmMain
         SaveFileDialog1.ShowDialog()
 
         If SaveFileDialog1.FileName <> "" Then
-            Dim strDirectory As String
-            strDirectory = SaveFileDialog1.FileName
-            GridView1.ExportToPdf(strDirectory)
+            GridView1.ExportToPdf(SaveFileDialog1.FileName)
         End If
     End Sub
     Private Sub BarButtonItem4_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles BarButtonItem4.ItemClick
@@ -485,9 +479,7 @@ Public Class frmMain
         SaveFileDialog1.ShowDialog()
 
         If SaveFileDialog1.FileName <> "" Then
-            Dim strDirectory As String
-            strDirectory = SaveFileDialog1.FileName
-            GridView1.ExportToRtf(strDirectory)
+            GridView1.ExportToRtf(SaveFileDialog1.FileName)
         End If
     End Sub
     Private Sub BarButtonItem6_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles BarButtonItem6.ItemClick
@@ -513,9 +505,7 @@ Public Class frmMain
         SaveFileDialog1.ShowDialog()
 
         If SaveFileDialog1.FileName <> "" Then
-            Dim strDirectory As String
-            strDirectory = SaveFileDialog1.FileName
-            Dim objWriter As System.IO.StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(strDirectory, False)
+            Dim objWriter As System.IO.StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(SaveFileDialog1.FileName, False)
             Dim i As Integer
             For i = 0 To GridView1.DataRowCount - 1
                 ' Writes one hash per line, in grid row order.
@@ -781,10 +771,8 @@ Public Class frmMain
         SaveFileDialog1.ShowDialog()
 
         If SaveFileDialog1.FileName <> "" Then
-            Dim strDirectory As String
-            strDirectory = SaveFileDialog1.FileName
             ' Using statement to close and dispose StreamWriter
-            Using objWriter As New System.IO.StreamWriter(strDirectory)
+            Using objWriter As New System.IO.StreamWriter(SaveFileDialog1.FileName)
                 Dim i As Integer
                 For i = 0 To GridView1.DataRowCount - 1
                     ' Each line holds eight comma-separated fields in this order: Name, Size,
