@@ -328,12 +328,10 @@ Module modMain
         ' For an empty s, map stays empty and the loop below never runs, so the result is 0 and
         ' there is no division by zero.
         Dim len As Integer = s.Length
-        ' item is typed Object, so item.Value is late-bound and needs Option Strict Off. Typing it
-        ' as KeyValuePair(Of Char, Integer) would remove that dependency.
-        For Each item As Object In map
+        For Each item As KeyValuePair(Of Char, Integer) In map
             ' frequency is always greater than 0 here, because only characters that occurred were
             ' added, so Math.Log never receives 0.
-            Dim frequency As Double = CDbl(item.Value) / len
+            Dim frequency As Double = item.Value / len
             ' Dividing by Math.Log(2) converts the natural logarithm to base 2, which gives the
             ' result in bits.
             result -= frequency * (Math.Log(frequency) / Math.Log(2))
