@@ -543,7 +543,7 @@ Public Class frmMain
             ' These shared fields are set before the single-file dialog is shown for this item.
             bIsDropped = True
             strDroppedFile = objName.ToString()
-            ' Check if droppen object is a File or a Dir
+            ' Check if the dropped object is a File or a Dir
             If (File.GetAttributes(strDroppedFile) And FileAttributes.Directory) = FileAttributes.Directory Then
 
                 ' A folder is listed, not shown in the single-file dialog, so the dialog must not take it later.
