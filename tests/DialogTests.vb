@@ -14,7 +14,7 @@ Public Class DialogTests
     End Sub
 
     <Fact>
-    Public Sub J13_DoubleClickOrDropShowsEveryValueOfTheFile()
+    Public Sub DoubleClickOrDropShowsEveryValueOfTheFile()
         Dim folder = TempTree()
         WithMain(Sub(form)
                    Dim node = Open(form, folder)
@@ -44,7 +44,7 @@ Public Class DialogTests
     End Sub
 
     <Fact>
-    Public Sub J8_VerifyShowsWhetherEachSavedValueStillMatches()
+    Public Sub VerifyShowsWhetherEachSavedValueStillMatches()
         Dim folder = TempTree()
         Dim her = IO.Path.Combine(folder, "results.HER")
         Ui.Run(Sub()

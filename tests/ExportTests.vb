@@ -1,6 +1,6 @@
 Public Class ExportTests
     <Fact>
-    Public Sub J7_SaveResultsWritesOneLineOfEightFieldsPerRow()
+    Public Sub SaveResultsWritesOneLineOfEightFieldsPerRow()
         Dim folder = TempTree()
         Dim her = IO.Path.Combine(folder, "results.HER")
         Ui.Run(Sub()
@@ -24,7 +24,7 @@ Public Class ExportTests
     End Function
 
     <Fact>
-    Public Sub J9_ExportWritesRealFilesWithTheVisibleColumnsAndRows()
+    Public Sub ExportWritesRealFilesWithTheVisibleColumnsAndRows()
         Dim folder = TempTree()
         Ui.Run(Sub()
                    Dim form = Hashed(folder)
@@ -57,7 +57,7 @@ Public Class ExportTests
     End Sub
 
     <Fact>
-    Public Sub J10_SaveAllValuesOnlyWritesOneHashPerLine()
+    Public Sub SaveAllValuesOnlyWritesOneHashPerLine()
         Dim folder = TempTree()
         Dim txt = IO.Path.Combine(folder, "values.txt")
         Ui.Run(Sub()
@@ -70,7 +70,7 @@ Public Class ExportTests
     End Sub
 
     <Fact>
-    Public Sub J11_CopyAllValuesPutsOneHashPerLineOnTheClipboard()
+    Public Sub CopyAllValuesPutsOneHashPerLineOnTheClipboard()
         Dim folder = TempTree()
         Ui.Run(Sub()
                    Dim form = Hashed(folder)
@@ -81,7 +81,7 @@ Public Class ExportTests
     End Sub
 
     <Fact>
-    Public Sub J12_PrintPreviewShowsTheRowsOnPages()
+    Public Sub PrintPreviewShowsTheRowsOnPages()
         Dim folder = TempTree()
         Ui.Run(Sub()
                    Dim form = Hashed(folder)

@@ -13,7 +13,7 @@ Public Class HashTests
     End Sub
 
     <Fact>
-    Public Sub J5_CalculateMD5FillsEachRowAndAnUnreadableFileGetsAnEmptyHash()
+    Public Sub CalculateMD5FillsEachRowAndAnUnreadableFileGetsAnEmptyHash()
         Dim folder = TempTree()
         WithMain(Sub(form)
                    List(form, folder)
@@ -26,7 +26,7 @@ Public Class HashTests
     End Sub
 
     <Fact>
-    Public Sub J6_ShannonFillsEachRowWithItsEntropy()
+    Public Sub ShannonFillsEachRowWithItsEntropy()
         Dim folder = TempTree()
         WithMain(Sub(form)
                    List(form, folder)

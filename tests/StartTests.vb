@@ -2,7 +2,7 @@ Imports DevExpress.LookAndFeel
 
 Public Class StartTests
     <Fact>
-    Public Sub J1_MainWindowOpensWithTreeRibbonAndReadyStatus()
+    Public Sub MainWindowOpensWithTreeRibbonAndReadyStatus()
         Ui.Run(Sub()
                    Dim form = StartMain()
                    Assert.Equal("Hash Explorer", form.Text)
@@ -16,7 +16,7 @@ Public Class StartTests
     End Sub
 
     <Fact>
-    Public Sub J15_SkinAndDropAreaToggleAreRestoredAtTheNextStart()
+    Public Sub SkinAndDropAreaToggleAreRestoredAtTheNextStart()
         Ui.Run(Sub()
                    Dim form = StartMain()
                    Dim skins = Find(Of ComboBox)(form)
@@ -42,7 +42,7 @@ Public Class StartTests
     End Sub
 
     <Fact>
-    Public Sub J16_AboutShowsNameAndVersionAndCloseApplicationCloses()
+    Public Sub AboutShowsNameAndVersionAndCloseApplicationCloses()
         Ui.Run(Sub()
                    Dim form = StartMain()
                    Dim shown As String = Nothing

@@ -7,7 +7,7 @@ Public Class TreeTests
     End Function
 
     <Fact>
-    Public Sub J2_ExpandingAFolderShowsFoldersThenFilesOnce()
+    Public Sub ExpandingAFolderShowsFoldersThenFilesOnce()
         Dim folder = TempTree()
         WithMain(Sub(form)
                    Dim node = Open(form, folder)
@@ -25,7 +25,7 @@ Public Class TreeTests
     End Sub
 
     <Fact>
-    Public Sub J3_FocusingAFolderListsItsFilesInTheGrid()
+    Public Sub FocusingAFolderListsItsFilesInTheGrid()
         Dim folder = TempTree()
         WithMain(Sub(form)
                    List(form, folder)
@@ -48,7 +48,7 @@ Public Class TreeTests
     End Sub
 
     <Fact>
-    Public Sub J4_SpaceChecksANodeItsChildrenFollowAndItsParentsBecomeIndeterminate()
+    Public Sub SpaceChecksANodeItsChildrenFollowAndItsParentsBecomeIndeterminate()
         Dim folder = TempTree()
         WithMain(Sub(form)
                    Dim node = Open(form, folder)
@@ -92,7 +92,7 @@ Public Class TreeTests
     End Sub
 
     <Fact>
-    Public Sub J14_DroppingAFolderListsItsFiles()
+    Public Sub DroppingAFolderListsItsFiles()
         Dim folder = TempTree()
         WithMain(Sub(form)
                    Dim data As New DataObject(DataFormats.FileDrop, New String() {folder})
@@ -107,7 +107,7 @@ Public Class TreeTests
     End Sub
 
     <Fact>
-    Public Sub J17_EnterOnAFileHandsItToTheSystemsOpener()
+    Public Sub EnterOnAFileHandsItToTheSystemsOpener()
         Dim folder = TempTree()
         ' A stand-in opener first on the PATH notes what it is handed.
         Dim noted = IO.Path.Combine(folder, "noted")
