@@ -542,7 +542,7 @@ Public Class frmMain
         For Each objName In objects
             ' These shared fields are set before the single-file dialog is shown for this item.
             bIsDropped = True
-            strDroppedFile = objName.ToString()
+            strDroppedFile = objName
             ' Check if the dropped object is a File or a Dir
             If (File.GetAttributes(strDroppedFile) And FileAttributes.Directory) = FileAttributes.Directory Then
 
